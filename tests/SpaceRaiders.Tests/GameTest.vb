@@ -20,8 +20,10 @@ Public MustInherit Class GameTest
         Return Field(level, "_TimerMain")
     End Function
 
+    ''' <summary>Steps the game for the given ticks, or until its form has closed.</summary>
     Protected Shared Sub Tick(level As Form, Optional times As Integer = 1)
         For i = 1 To times
+            If level.IsDisposed Then Return
             GetType(Timer).GetMethod("OnTick", Hidden).Invoke(GameTimer(level), {EventArgs.Empty})
         Next
     End Sub
@@ -88,6 +90,18 @@ Public MustInherit Class GameTest
     Protected Shared Sub PlaceAbove(target As Control, shooter As Control, Optional offset As Integer = 0)
         target.Top = shooter.Top - target.Height - 10
         target.Left = shooter.Left + offset
+    End Sub
+
+    ''' <summary>Leaves alien 1 the last one standing, 14 killed, right above a shot the ship fires now:
+    ''' two ticks bring the kill.</summary>
+    Protected Shared Sub AimAtTheLastAlien(level As Form)
+        Dim row = Aliens(level)
+        For Each a In row.Skip(1)
+            a.Visible = False
+        Next
+        SetField(level, "Killed", 14)
+        Press(level, Keys.Space)
+        PlaceAbove(row(0), level.Controls("Shooter"))
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
