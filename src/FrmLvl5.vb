@@ -313,8 +313,9 @@ Public Class FrmLvl5
         End If
     End Sub
     'GAME OVER AS HIT ALL THE ALIENS HERE
+    ' The loss flag is not read here; CheckGameOverAsHitByAlienShot acts on it later in the same tick.
     Private Sub CheckGameOver()
-        If ((Alien.Top + Alien.Height >= Shooter.Top) And Alien.Visible = True) Or loss = True Then
+        If ((Alien.Top + Alien.Height >= Shooter.Top) And Alien.Visible = True) Then
             TimerMain.Enabled = False
 
             x = NumLIfe

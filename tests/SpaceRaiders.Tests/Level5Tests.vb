@@ -44,4 +44,16 @@ Public Class Level5Tests
         Assert.True(boss.Visible)
         Assert.Equal(14, Field(level, "hit"))
     End Sub
+
+    <Fact>
+    Public Sub OneHitByTheBossShotEndsTheGameOnce()
+        level.AShot.Left = level.Shooter.Left
+        level.AShot.Top = level.Shooter.Top - level.AShot.Height
+        level.AShot.Visible = True
+
+        Dim texts = Answer(Sub() Tick(level), DialogResult.No)
+
+        Assert.Equal({"Game Over - Earth Invaded", "Your score is 2000,Play Again?"}, texts)
+        Assert.True(level.IsDisposed)
+    End Sub
 End Class
