@@ -112,7 +112,7 @@ Public Class FrmLvl3
             rno = Rnd() * 50 + 1  'randomize which alien will shoot next
             ' Only one alien shot exists at a time, so no alien can fire until alShot has been
             ' hidden.
-            If Rnd() <= 40 And Alien(x).Visible = True And alShot.Visible = False Then
+            If rno <= 40 And Alien(x).Visible = True And alShot.Visible = False Then
                 My.Computer.Audio.Play(My.Resources.Shot, AudioPlayMode.Background)
                 alShot.Top = Alien(x).Top
                 alShot.Left = Alien(x).Left + ((Alien(x).Width / 2) - (alShot.Width / 2)) 'define the left location for alShot

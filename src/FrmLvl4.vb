@@ -103,7 +103,7 @@ Public Class FrmLvl4
 
     Private Sub AlienShot()
         For i = 1 To NumAlien
-            If Rnd() <= 40 And Alien(i).Visible = True And AShot.Visible = False Then
+            If Rnd() * 50 + 1 <= 40 And Alien(i).Visible = True And AShot.Visible = False Then
                 My.Computer.Audio.Play(My.Resources.Shot, AudioPlayMode.Background)
                 AShot.Top = Alien(i).Top
                 AShot.Left = Alien(i).Left + Alien(i).Width / 2 - AShot.Width / 2

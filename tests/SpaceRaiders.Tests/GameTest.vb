@@ -104,6 +104,21 @@ Public MustInherit Class GameTest
         PlaceAbove(row(0), level.Controls("Shooter"))
     End Sub
 
+    ''' <summary>With only alien 1 left, ticks the level 100 times, taking the alien shot away after
+    ''' each, and returns how many ticks fired one.</summary>
+    Protected Shared Function ShotsOfOneAlien(level As Form, shot As Control) As Integer
+        For Each a In Aliens(level).Skip(1)
+            a.Visible = False
+        Next
+        Dim fired = 0
+        For i = 1 To 100
+            Tick(level)
+            If shot.Visible Then fired += 1
+            shot.Visible = False
+        Next
+        Return fired
+    End Function
+
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each f In Application.OpenForms.Cast(Of Form)().ToList()
             f.Dispose()

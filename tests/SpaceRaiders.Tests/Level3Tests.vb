@@ -34,4 +34,9 @@ Public Class Level3Tests
         Assert.True(level.IsDisposed)
         Assert.Null(Showing(Of FrmLvl4)())
     End Sub
+
+    <Fact>
+    Public Sub AnAlienFiresAtRandomNotOnEveryTick()
+        Assert.InRange(ShotsOfOneAlien(level, level.alShot), 1, 99)
+    End Sub
 End Class

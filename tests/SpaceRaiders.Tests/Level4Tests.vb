@@ -66,4 +66,9 @@ Public Class Level4Tests
         Assert.True(level.IsDisposed)
         Assert.NotNull(Showing(Of FrmLvl5)())
     End Sub
+
+    <Fact>
+    Public Sub AnAlienFiresAtRandomNotOnEveryTick()
+        Assert.InRange(ShotsOfOneAlien(level, level.AShot), 1, 99)
+    End Sub
 End Class
