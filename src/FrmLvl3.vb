@@ -130,9 +130,10 @@ Public Class FrmLvl3
     Private Sub MoveAlly()
         If Ally.Visible Then Ally.Left -= SpeedAlly 'move the Ally from the right to the left
         ' The ally is hidden once its centre passes the left edge. With Width 50, that happens
-        ' when Left drops below -25.
+        ' when Left drops below -25. It goes back to the right edge for its next crossing.
         If Ally.Left + Ally.Width / 2 < ClientRectangle.Left Then
             Ally.Visible = False
+            Ally.Left = ClientRectangle.Width - Ally.Width
         End If
     End Sub
     Private Sub MoveShooter() ' move the shooter

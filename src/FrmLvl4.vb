@@ -209,11 +209,13 @@ Public Class FrmLvl4
             Ally.Left = Ally.Left - SpeedAlly
         End If
 
-        ' The ally is hidden once its centre passes the left edge.
+        ' The ally is hidden once its centre passes the left edge, and goes back 574 px to the
+        ' right, at its own height, for its next crossing.
         If Ally.Left + Ally.Width / 2 < Me.ClientRectangle.Left Then
             Dim point As Point
             point = Ally.Location
             point.Offset(574, 190)
+            Ally.Left = point.X
             Ally.Visible = False
         End If
 

@@ -180,10 +180,12 @@ Public Class FrmLvl5
         If Ally.Visible = True Then
             Ally.Left -= SpeedAlly
         End If
-        ' The ally is hidden once half of it is past the left edge. A hidden ally does not move.
+        ' The ally is hidden once half of it is past the left edge, and goes back 574 px to the
+        ' right, at its own height, for its next crossing. A hidden ally does not move.
         If Ally.Left + (Ally.Width / 2) < Me.ClientRectangle.Left Then
             Dim y As Point = Ally.Location
             y.Offset(574, 190)
+            Ally.Left = y.X
             Ally.Visible = False
         End If
     End Sub

@@ -119,6 +119,22 @@ Public MustInherit Class GameTest
         Return fired
     End Function
 
+    ''' <summary>Ticks until the shown ally has passed the left edge, and a little more: by then it
+    ''' must be crossing the screen again from the right.</summary>
+    Protected Shared Sub AssertTheAllyComesBack(level As Form)
+        Dim ally = level.Controls("Ally")
+        Dim texts = Answer(
+            Sub()
+                Do
+                    Tick(level)
+                Loop Until ally.Left < 0
+                Tick(level, 10)
+            End Sub)
+        Assert.Empty(texts)
+        Assert.True(ally.Visible)
+        Assert.InRange(ally.Left, 0, level.ClientSize.Width - ally.Width)
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each f In Application.OpenForms.Cast(Of Form)().ToList()
             f.Dispose()

@@ -39,4 +39,10 @@ Public Class Level3Tests
     Public Sub AnAlienFiresAtRandomNotOnEveryTick()
         Assert.InRange(ShotsOfOneAlien(level, level.alShot), 1, 99)
     End Sub
+
+    <Fact>
+    Public Sub TheAllyComesBackFromTheRightAfterCrossing()
+        SetField(level, "Killed", 13)
+        AssertTheAllyComesBack(level)
+    End Sub
 End Class

@@ -71,4 +71,10 @@ Public Class Level4Tests
     Public Sub AnAlienFiresAtRandomNotOnEveryTick()
         Assert.InRange(ShotsOfOneAlien(level, level.AShot), 1, 99)
     End Sub
+
+    <Fact>
+    Public Sub TheAllyComesBackFromTheRightAfterCrossing()
+        SetField(level, "Killed", 13)
+        AssertTheAllyComesBack(level)
+    End Sub
 End Class

@@ -56,4 +56,10 @@ Public Class Level5Tests
         Assert.Equal({"Game Over - Earth Invaded", "Your score is 2000,Play Again?"}, texts)
         Assert.True(level.IsDisposed)
     End Sub
+
+    <Fact>
+    Public Sub TheAllyComesBackFromTheRightAfterCrossing()
+        SetField(level, "hit", 11)
+        AssertTheAllyComesBack(level)
+    End Sub
 End Class
