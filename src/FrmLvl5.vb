@@ -146,9 +146,9 @@ Public Class FrmLvl5
             (PPShot1.Visible = True) And
             (Alien.Visible = True) Then
 
-            ' The alien is hidden only when hit is already 14 before this hit is counted.
-            ' CheckGameOver then sees the new count and declares the win.
-            If hit >= 14 Then Alien.Visible = False
+            ' The alien is hidden on the hit that brings hit to 14, where CheckGameOver declares
+            ' the win, so the other shot of the volley cannot hit it again.
+            If hit >= 13 Then Alien.Visible = False
             My.Computer.Audio.Play(My.Resources.Hit, AudioPlayMode.Background)
             PPShot1.Visible = False
             GotPower = False
@@ -162,7 +162,7 @@ Public Class FrmLvl5
             (PPShot2.Visible = True) And
             (Alien.Visible = True) Then
             GotPower = False
-            If hit >= 14 Then Alien.Visible = False
+            If hit >= 13 Then Alien.Visible = False
             My.Computer.Audio.Play(My.Resources.Hit, AudioPlayMode.Background)
             PPShot2.Visible = False
             hit += 1

@@ -62,4 +62,16 @@ Public Class Level5Tests
         SetField(level, "hit", 11)
         AssertTheAllyComesBack(level)
     End Sub
+
+    <Fact>
+    Public Sub AVolleyWhoseTwoShotsBothHitWinsOnce()
+        SetField(level, "hit", 13)
+        SetField(level, "GotPower", True)
+        Press(level, Keys.Space)
+        PlaceAbove(boss, level.PPShot1, -20)
+
+        Dim texts = Answer(Sub() Tick(level, 2), DialogResult.No, DialogResult.No)
+
+        Assert.Equal({"Earth Is Saved - You Won!!!", "Your score is 2000,Play Again?"}, texts)
+    End Sub
 End Class
