@@ -64,13 +64,12 @@ Public Class FrmLvl4
     End Sub
 
     Private Sub FormMain_KeyDow(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
-        ' 39 and 37 are the Right and Left arrow key codes; pressing one clears the other, so the
-        ' ship follows the last arrow pressed.
-        If e.KeyValue = 39 Then
+        ' Pressing one arrow clears the other, so the ship follows the last arrow pressed.
+        If e.KeyValue = Keys.Right Then
             SR = True
             SL = False
         End If
-        If e.KeyValue = 37 Then
+        If e.KeyValue = Keys.Left Then
             SL = True
             SR = False
         End If
@@ -231,10 +230,10 @@ Public Class FrmLvl4
     End Sub
 
     Private Sub FormMain_KeyUp(sender As Object, e As KeyEventArgs) Handles Me.KeyUp
-        If e.KeyValue = 39 Then
+        If e.KeyValue = Keys.Right Then
             SR = False
         End If
-        If e.KeyValue = 37 Then
+        If e.KeyValue = Keys.Left Then
 
             SL = False
         End If

@@ -51,16 +51,16 @@ Public Class FrmLvl5
 
     End Sub
     Private Sub FormMain_KeyDow(sender As Object, e As KeyEventArgs) Handles Me.KeyDown 'Shooter movement
-        If e.KeyValue = 39 Then 'right arrow
+        If e.KeyValue = Keys.Right Then
             SR = True
             SL = False
         End If
-        If e.KeyValue = 37 Then 'left arrow
+        If e.KeyValue = Keys.Left Then
             SL = True
             SR = False
         End If
         ' While the power-up is active this shot also launches, but the next tick hides it.
-        If e.KeyValue = 32 And PShot.Visible = False Then '32 is id for space <- PErson shoot 
+        If e.KeyValue = Keys.Space And PShot.Visible = False Then
             My.Computer.Audio.Play(My.Resources.Shot, AudioPlayMode.Background)
             PShot.Top = Shooter.Top
             ' Centres the shot on the ship. With width 50 and shot width 10, the shot lands at
@@ -70,7 +70,7 @@ Public Class FrmLvl5
         End If
 
         If GotPower = True Then
-            If e.KeyValue = 32 And PPShot2.Visible = False And PPShot1.Visible = False Then '32 is id for space <- PErson shoot 
+            If e.KeyValue = Keys.Space And PPShot2.Visible = False And PPShot1.Visible = False Then
                 My.Computer.Audio.Play(My.Resources.Shot, AudioPlayMode.Background)
                 PPShot1.Top = Shooter.Top
                 ' Puts one shot near each wing, at Shooter.Left + 5 and Shooter.Left + 45.
@@ -200,10 +200,10 @@ Public Class FrmLvl5
     End Sub
 
     Private Sub FormMain_KeyUp(sender As Object, e As KeyEventArgs) Handles Me.KeyUp
-        If e.KeyValue = 39 Then
+        If e.KeyValue = Keys.Right Then
             SR = False
         End If
-        If e.KeyValue = 37 Then
+        If e.KeyValue = Keys.Left Then
             SL = False
         End If
     End Sub
