@@ -17,8 +17,8 @@ Public Class FrmLvl1
     ''' The arrays hold indices 0 to 15, but only 1 to NumAlien are used, so index 0 stays Nothing.
     ''' </summary>
     Const NumAlien = 15
-    Dim ARight(15) As Boolean
-    Dim Alien(15) As PictureBox
+    Dim ARight(NumAlien) As Boolean
+    Dim Alien(NumAlien) As PictureBox
     ''' <summary>
     ''' This shared field is the loop counter in every alien loop, so setting it inside a loop also
     ''' ends that loop.
@@ -114,7 +114,7 @@ Public Class FrmLvl1
 
     Private Sub PFireShot()
         If Shot.Visible = True Then
-            Shot.Top -= +SpeedShot
+            Shot.Top -= SpeedShot
         End If
         ' A miss is counted only when the whole shot has left the top, and hiding it stops a
         ' second count.
@@ -127,9 +127,9 @@ Public Class FrmLvl1
     Private Sub MoveAlien()
         For x = 1 To NumAlien
             If ARight(x) = True Then
-                Alien(x).Left += +SpeedAlien
+                Alien(x).Left += SpeedAlien
             Else
-                Alien(x).Left -= +SpeedAlien
+                Alien(x).Left -= SpeedAlien
             End If
 
             ' Each alien turns on its own when it crosses an edge and drops alienDown (50 px) each

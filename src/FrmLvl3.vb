@@ -37,7 +37,7 @@ Public Class FrmLvl3
         PShot.Visible = False
         alShot.Visible = False
         loss = False       'set the loss value
-        Shooter.Visible() = True
+        Shooter.Visible = True
         Ally.Visible = False
         rno = 0           'set the rno value
         x = 1
@@ -48,7 +48,7 @@ Public Class FrmLvl3
             ' so they enter one after another.
             Alien(x).Left = -54 * x - x * 6
             Alien(x).Top = 0
-            Alien(x).Visible() = True 'To enable the aliens users see
+            Alien(x).Visible = True 'To enable the aliens users see
             x += 1
         End While
         SpeedAlien = 6       'set the speed of the aliens
@@ -302,7 +302,7 @@ Public Class FrmLvl3
             Alien(x).Image = My.Resources.Alien 'linkage the alien picturebox with alien image 
             Alien(x).Width = 50
             Alien(x).Height = 50
-            Alien(x).BackColor() = Color.Transparent
+            Alien(x).BackColor = Color.Transparent
             Controls.Add(Alien(x)) 'add the alien to the control field
             x += 1
         End While

@@ -269,7 +269,7 @@ Public Class FrmLvl4
             ARight(x) = True
             ' This is -60 * x: alien 1 starts at -60 and alien 15 at -900. That gives 50 px aliens
             ' with 10 px gaps, all off screen to the left, entering one after another.
-            Alien(x).Left = (-54) * (x) - (x * 6)
+            Alien(x).Left = -54 * x - x * 6
             Alien(x).Top = 0
             Alien(x).Visible = True
 

@@ -93,7 +93,7 @@ Public Class FrmLvl5
         End If
         ' Assigning to Integer rounds, so rno ranges over 1..1001. Three of those values bring the
         ' ally, as does hit reaching 11.
-        rno = (Rnd() * 1000 + 1)
+        rno = Rnd() * 1000 + 1
         If (rno = 51 Or rno = 640 Or rno = 5 Or hit = 11) And Ally.Visible = False Then
             Ally.Visible = True
         End If
@@ -102,7 +102,7 @@ Public Class FrmLvl5
     Private Sub Boost()
         ' The result ranges over 1..251, so a roll of 5 is about 1 chance in 250 per tick.
         ' Reaching hit 13 also shows the power-up.
-        rnoForPower = (Rnd() * 250 + 1)
+        rnoForPower = Rnd() * 250 + 1
         ' pshown caps the power-up at two showings per game, as set in LoadSettings.
         If (rnoForPower = 5 Or hit = 13) And Power.Visible = False And pshown >= 1 Then
             pshown = pshown - 1
@@ -193,9 +193,9 @@ Public Class FrmLvl5
         ' Right wins when both flags are set. The edge test runs before the step, so a 9-pixel
         ' step can overshoot an edge by up to 8 pixels.
         If SR = True And Shooter.Left + Shooter.Width < Me.ClientRectangle.Width Then
-            Shooter.Left += (playerS)
+            Shooter.Left += playerS
         ElseIf SL = True And Shooter.Left > Me.ClientRectangle.Left Then
-            Shooter.Left -= (playerS)
+            Shooter.Left -= playerS
         End If
     End Sub
 
@@ -216,9 +216,9 @@ Public Class FrmLvl5
     End Sub
     Private Sub LoadSettings()
         Paused = False
-        SpeedPShot = (9)
-        SpeedAShot = (8)
-        playerS = (9)
+        SpeedPShot = 9
+        SpeedAShot = 8
+        playerS = 9
         SpeedAlly = 5
         PShot.Visible = False
         AShot.Visible = False
