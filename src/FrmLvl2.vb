@@ -24,7 +24,7 @@ Public Class FrmLvl2
         CheckGameOverAsHit()
         Randomize()
     End Sub
-    Private Sub FormMain_KeyDow(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+    Private Sub FormMain_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         If e.KeyValue = Keys.Right Then
             SR = True
             SL = False
@@ -48,7 +48,7 @@ Public Class FrmLvl2
     ''' This also handles KeyDown, so the aliens launch shots only on key presses. Only one alien
     ''' shot exists, so once AShot is shown the later aliens in the loop are skipped.
     ''' </summary>
-    Private Sub FormMain_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+    Private Sub AlienShot(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         For x As Integer = 1 To NumAlien
             If Rnd() <= 30 And Alien(x).Visible = True And AShot.Visible = False Then
                 My.Computer.Audio.Play(My.Resources.Shot, AudioPlayMode.Background)

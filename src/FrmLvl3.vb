@@ -82,7 +82,7 @@ Public Class FrmLvl3
         Randomize()
     End Sub      'Control left,right moving and shooring speed
 
-    Private Sub FormMain_KeyDow(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub FormMain_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         'Control events when user pressed key down
         If e.KeyValue = Keys.Right Then SR = True : SL = False   'if right then turn on right movement and off left movement
         If e.KeyValue = Keys.Left Then SL = True : SR = False   'if left then turn on left movement and off right movement

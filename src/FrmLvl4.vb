@@ -39,7 +39,7 @@ Public Class FrmLvl4
     ''' </summary>
     Private Sub TimerMain_Tick(sender As Object, e As EventArgs) Handles TimerMain.Tick
         If GotPower = True Then
-            PowerEnabeled()
+            PowerEnabled()
             PowerShotHitCheck()
             ' While the double shot is active, the single shot is hidden every tick, so the two
             ' kinds are never in flight together.
@@ -63,7 +63,7 @@ Public Class FrmLvl4
         Randomize()
     End Sub
 
-    Private Sub FormMain_KeyDow(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+    Private Sub FormMain_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         ' Pressing one arrow clears the other, so the ship follows the last arrow pressed.
         If e.KeyValue = Keys.Right Then
             SR = True
@@ -145,7 +145,7 @@ Public Class FrmLvl4
 
     End Sub
 
-    Private Sub PowerEnabeled()
+    Private Sub PowerEnabled()
 
         If PPShot1.Visible = True Then
             PPShot1.Top = PPShot1.Top - SpeedPShot

@@ -29,7 +29,7 @@ Public Class FrmLvl5
         ' While the power-up is active, the single shot is hidden every tick, so only the paired
         ' shots fly.
         If GotPower = True Then
-            PowerEnabeled()
+            PowerEnabled()
             PowerShotHitCheck()
             PShot.Visible = False
         Else
@@ -50,7 +50,7 @@ Public Class FrmLvl5
         Randomize()
 
     End Sub
-    Private Sub FormMain_KeyDow(sender As Object, e As KeyEventArgs) Handles Me.KeyDown 'Shooter movement
+    Private Sub FormMain_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown 'Shooter movement
         If e.KeyValue = Keys.Right Then
             SR = True
             SL = False
@@ -120,7 +120,7 @@ Public Class FrmLvl5
             PPShot2.Left = Shooter.Left + Shooter.Width - (PPShot2.Width / 2)
         End If
     End Sub
-    Private Sub PowerEnabeled()
+    Private Sub PowerEnabled()
         If PPShot1.Visible = True Then
             PPShot1.Top -= SpeedPShot
         End If
@@ -183,9 +183,9 @@ Public Class FrmLvl5
         ' The ally is hidden once half of it is past the left edge, and goes back 574 px to the
         ' right, at its own height, for its next crossing. A hidden ally does not move.
         If Ally.Left + (Ally.Width / 2) < Me.ClientRectangle.Left Then
-            Dim y As Point = Ally.Location
-            y.Offset(574, 190)
-            Ally.Left = y.X
+            Dim point As Point = Ally.Location
+            point.Offset(574, 190)
+            Ally.Left = point.X
             Ally.Visible = False
         End If
     End Sub

@@ -1,9 +1,9 @@
 Public Class Start
 
-    Public Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Public Sub Start_Load(sender As Object, e As EventArgs) Handles MyBase.Load
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles btnStart.Click
+    Private Sub btnStart_Click(sender As Object, e As EventArgs) Handles btnStart.Click
         FrmLvl1.Show()
         ' Hidden rather than closed, so this form stays alive.
         Me.Hide()
